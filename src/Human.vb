@@ -54,17 +54,16 @@ Public Class Human
     Private mstrMail As String = ""
     Private mstrName As String = ""
     Private mintAge As Integer = 0
-    Private mintAddressLength As String = ""
+    Private mintAddressLength As Integer = 0
     Private mintLength As Integer
 
 #End Region
 
     'Constractor 
     Public Sub New(ByVal intLength As Integer)
-        ' The address limit is kept as text and turned back into a number by CDbl in both address
-        ' setters. For example, New(40) stores "40", so a 41-character address is rejected with a
-        ' message that shows 40.
-        mintAddressLength = CStr(intLength)
+        ' The address limit for both address setters. For example, New(40) rejects a 41-character
+        ' address with a message that shows 40.
+        mintAddressLength = intLength
     End Sub
 
 #Region " Property "
@@ -217,7 +216,7 @@ Public Class Human
         Set(ByVal Value As String)
             ' Assigning Nothing here, or to any other checked setter, raises
             ' NullReferenceException from Value.Length rather than IncorrectPropertyException.
-            If Value.Length > CDbl(mintAddressLength) Then
+            If Value.Length > mintAddressLength Then
 
                 Throw New IncorrectPropertyException( _
                     "住所は" & mintAddressLength.ToString & _
@@ -238,7 +237,7 @@ Public Class Human
         End Get
         Set(ByVal Value As String)
 
-            If Value.Length > CDbl(mintAddressLength) Then
+            If Value.Length > mintAddressLength Then
                 Throw New IncorrectPropertyException( _
                         "住所は" & mintAddressLength.ToString & _
                         "文字以内で入力してください")
