@@ -55,7 +55,6 @@ Public Class Human
     Private mstrName As String = ""
     Private mintAge As Integer = 0
     Private mintAddressLength As Integer = 0
-    Private mintLength As Integer
 
 #End Region
 
@@ -127,10 +126,9 @@ Public Class Human
                 '英語データ
             Else
                 'size check
-                mintLength = Value.Length
                 ' When pblnkanji is False, an empty reading is rejected as well as an overlong
                 ' one. When it is True, an empty string is accepted.
-                If mintLength = 0 Or mintLength > mcintFuriganaLength Then
+                If Value.Length = 0 Or Value.Length > mcintFuriganaLength Then
                     Throw New IncorrectPropertyException( _
                                 "カタカナの名前を" & mcintFuriganaLength.ToString & _
                                 "文字以内で入力してください")
