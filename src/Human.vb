@@ -150,12 +150,9 @@ Public Class Human
         End Get
         Set(ByVal Value As String)
             If Value.Length > mcintRNameLength Then
-                If (Value.Length > mcintRNameLength) Then
-                    Throw New IncorrectPropertyException( _
+                Throw New IncorrectPropertyException( _
                     "ローマ字は" & mcintRNameLength.ToString & _
                     "文字以内で入力してください")
-                End If
-                mstrZip = Value
             Else
                 mstrRName = Value
             End If
